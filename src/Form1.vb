@@ -139,7 +139,7 @@ Err:
     End Sub
 
     Sub DBOPEN()
-        Dim SourceID As String = "192.168.55.232"
+        Dim SourceID As String = My.Settings.SourceID
         Dim passwd As String = "YOUR_DB_PASSWORD"
 
         Server = New ADODB.Connection
