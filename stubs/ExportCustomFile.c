@@ -27,7 +27,9 @@ static GByteArray *attachment(const char *szIn, const char *szPassword, const ch
     GByteArray *bytes = NULL;
     if (!doc)
         return NULL;
-    gchar *suffix = g_ascii_strdown(g_strconcat(".", szName, NULL), -1);
+    gchar *dot_name = g_strconcat(".", szName, NULL);
+    gchar *suffix = g_ascii_strdown(dot_name, -1);
+    g_free(dot_name);
     GList *list = poppler_document_get_attachments(doc);
     for (GList *l = list; l && !bytes; l = l->next) {
         PopplerAttachment *a = l->data;
