@@ -8,11 +8,10 @@ PopplerDocument *open_pdf(const char *szIn, const char *szPassword);
 int DSTSPdfSigVerifyF(const char *pram1, const uint16_t *pram2, const uint16_t *pram3, const uint16_t *pram4, const uint16_t *pram5)
 {
     PopplerDocument *doc = open_pdf(pram1, NULL);
-    int valid = 0;
     if (!doc)
         return 0;
     GList *fields = poppler_document_get_signature_fields(doc);
-    valid = fields != NULL;
+    int valid = fields != NULL;
     for (GList *l = fields; l; l = l->next) {
         PopplerSignatureInfo *info = poppler_form_field_signature_validate_sync(l->data, 0, NULL, NULL);
         if (!info || poppler_signature_info_get_signature_status(info) != POPPLER_SIGNATURE_VALID)
