@@ -88,16 +88,20 @@ Err:
         If String.IsNullOrEmpty(filePath) Then
 
         Else
-            ' If either call returns 0 or less, the row is still saved with whatever XmlText
-            ' already held.
+            ' If either call returns 0 or less, nothing is saved: the error lands at btnPdf's Err.
             Dim nLen As Integer = EXPFile.NTS_GetFileSize(filePath, password, NF, 0)
             If nLen > 0 Then
 
                 Dim arrBuff() As Byte
                 ' Bounds 0 To nLen give nLen+1 bytes, and the whole array is decoded.
                 ReDim arrBuff(0 To nLen)
-                Dim pbuff As IntPtr = Marshal.UnsafeAddrOfPinnedArrayElement(arrBuff, 0)
-                nLen = EXPFile.NTS_GetFileBuf(filePath, password, NF, pbuff, 0)
+                Dim hBuff As GCHandle = GCHandle.Alloc(arrBuff, GCHandleType.Pinned)
+                Try
+                    Dim pbuff As IntPtr = hBuff.AddrOfPinnedObject()
+                    nLen = EXPFile.NTS_GetFileBuf(filePath, password, NF, pbuff, 0)
+                Finally
+                    hBuff.Free()
+                End Try
                 If nLen > 0 Then
                     Dim sb As New System.Text.StringBuilder
 
@@ -112,7 +116,7 @@ Err:
 
                 End If
             End If
-
+            If nLen <= 0 Then Throw New Exception("PDF 파일에서 XML 자료를 가져오지 못했습니다")
 
             DBOPEN()
 
@@ -140,11 +144,13 @@ Err:
 
     Sub DBOPEN()
         Dim SourceID As String = My.Settings.SourceID
-        Dim passwd As String = "YOUR_DB_PASSWORD"
+        Dim passwd As String = My.Settings.Password
 
+        ' 0 is adStateClosed; the connection of an earlier click is closed before a new one opens.
+        If Server IsNot Nothing AndAlso Server.State <> 0 Then Server.Close()
         Server = New ADODB.Connection
         Server.CursorLocation = 3
-        Server.ConnectionString = "Provider=SQLOLEDB.1;server=" & SourceID & ";uid=sa;pwd=" & passwd & ";database=QUARILOR;Connect Timeout=300"
+        Server.ConnectionString = "Provider=SQLOLEDB.1;server=" & SourceID & ";uid=" & My.Settings.UserID & ";pwd=" & passwd & ";database=QUARILOR;Connect Timeout=300"
         Server.Open()
 
     End Sub

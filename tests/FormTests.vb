@@ -20,11 +20,10 @@ Public Class FormTests
     Sub SaveInsertsThenOverwritesTheRow()
         Dim id As String = Nothing
         Dim form = NewForm(id)
-        Choose(form, "no-such.pdf")
-        SetField(form, "XmlText", "<first/>")
+        Choose(form, MakePdf("kim.xml", "<?xml version=""1.0"" encoding=""UTF-8""?>" & vbLf & "<first/>"))
         form.PDF_TEXT()
         Assert.Equal("<first/>", SavedXml(form, id))
-        SetField(form, "XmlText", "<second/>")
+        Choose(form, MakePdf("kim.xml", "<?xml version=""1.0"" encoding=""UTF-8""?>" & vbLf & "<second/>"))
         form.PDF_TEXT()
         Assert.Equal("<second/>", SavedXml(form, id))
     End Sub
@@ -40,11 +39,13 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Sub PdfWithoutXmlStillSavesTheRow()
+    Sub PdfWithoutXmlSavesNothing()
         Dim id As String = Nothing
         Dim form = NewForm(id)
+        SetField(form, "XmlText", "<earlier/>")
         Choose(form, MakePdf("kim.txt", "<root/>"))
-        form.PDF_TEXT()
-        Assert.Equal(DBNull.Value, SavedXml(form, id))
+        Assert.ThrowsAny(Of Exception)(Sub() form.PDF_TEXT())
+        form.DBOPEN()
+        Assert.Null(SavedXml(form, id))
     End Sub
 End Class

@@ -35,16 +35,27 @@ Module TestFiles
         SetField(form, "password", String.Empty)
     End Sub
 
-    ' DU_XML of the row for the ME_ID, read back with the procedure that the form uses.
+    ' DU_XML of the row for the ME_ID, read back with the procedure that the form uses; Nothing without a row.
     Function SavedXml(form As Form1, id As String) As Object
         Dim rs As New ADODB.Recordset
         rs.Open("EXEC X_YU_2015_XML '2015','" & Replace(id, "'", "''") & "','TTTT'", form.Server, 2, 3)
-        Assert.False(rs.BOF)
+        If rs.BOF Then Return Nothing
         Return rs.Fields("DU_XML").Value
     End Function
 
+    ' Mono reads settings from the entry assembly's config, and a test domain has none; this puts
+    ' the program's settings from the test's copy of App.config where the form reads them.
+    Sub LoadSettings()
+        Dim settings As SettingsBase = GetType(Form1).Assembly.GetType("PDF_SAVE.My.MySettings").GetProperty("Default").GetValue(Nothing)
+        Dim section As ClientSettingsSection = ConfigurationManager.GetSection("applicationSettings/PDF_SAVE.My.MySettings")
+        For Each setting As SettingElement In section.Settings
+            settings(setting.Name) = setting.Value.ValueXml.InnerText
+        Next
+    End Sub
+
     ' A form whose ME_ID box holds a new ID, with a quote and a backslash in it.
     Function NewForm(ByRef id As String) As Form1
+        LoadSettings()
         Dim form As New Form1
         id = "a'\" & Guid.NewGuid().ToString("N").Substring(0, 12)
         form.Controls.Find("tME_ID", True)(0).Text = id

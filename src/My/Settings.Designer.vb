@@ -52,6 +52,22 @@ Namespace My
                 Return CType(Me("SourceID"),String)
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property UserID() As String
+            Get
+                Return CType(Me("UserID"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property Password() As String
+            Get
+                Return CType(Me("Password"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 

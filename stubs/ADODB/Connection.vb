@@ -16,4 +16,15 @@ Public Class Connection
             command.ExecuteNonQuery()
         End Using
     End Sub
+
+    ' 1 (adStateOpen) while the server is open, else 0 (adStateClosed).
+    Public ReadOnly Property State As Integer
+        Get
+            Return If(Db IsNot Nothing AndAlso Db.State = ConnectionState.Open, 1, 0)
+        End Get
+    End Property
+
+    Public Sub Close()
+        Db.Close()
+    End Sub
 End Class
