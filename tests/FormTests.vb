@@ -1,4 +1,7 @@
 Public Class FormTests
+    ' The declaration line that the tax office's XML begins with.
+    Const Declaration = "<?xml version=""1.0"" encoding=""UTF-8""?>" & vbLf
+
     <Fact>
     Sub StartShowsForm1()
         Using program = Process.Start("mono", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PDFSAVE.exe"))
@@ -20,10 +23,10 @@ Public Class FormTests
     Sub SaveInsertsThenOverwritesTheRow()
         Dim id As String = Nothing
         Dim form = NewForm(id)
-        Choose(form, MakePdf("kim.xml", "<?xml version=""1.0"" encoding=""UTF-8""?>" & vbLf & "<first/>"))
+        Choose(form, MakePdf("kim.xml", Declaration & "<first/>"))
         form.PDF_TEXT()
         Assert.Equal("<first/>", SavedXml(form, id))
-        Choose(form, MakePdf("kim.xml", "<?xml version=""1.0"" encoding=""UTF-8""?>" & vbLf & "<second/>"))
+        Choose(form, MakePdf("kim.xml", Declaration & "<second/>"))
         form.PDF_TEXT()
         Assert.Equal("<second/>", SavedXml(form, id))
     End Sub
@@ -33,7 +36,7 @@ Public Class FormTests
         Dim id As String = Nothing
         Dim form = NewForm(id)
         Dim xml = "<root><이름>김길동</이름><a b='1'>C:\x</a></root>" & vbLf
-        Choose(form, MakePdf("kim.xml", "<?xml version=""1.0"" encoding=""UTF-8""?>" & vbLf & xml))
+        Choose(form, MakePdf("kim.xml", Declaration & xml))
         form.PDF_TEXT()
         Assert.Equal(xml, SavedXml(form, id))
     End Sub
