@@ -20,7 +20,6 @@ Public Class Form1
     End Sub
 
     Private Sub btnPdf_Click(sender As Object, e As EventArgs) Handles btnPdf.Click
-        Dim openFileDialog1 As New OpenFileDialog()
         Dim sPath As String
 
         ' Exceptions here and in PDF_Read and PDF_TEXT land at Err, which launches the helper
